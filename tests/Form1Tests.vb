@@ -25,6 +25,32 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Each simulation button plays its shipped file, one row a second, and leaves the planet's 10 px
+    ''' marker where the file's last row puts it: 50 px per AU from the sun, turned by the button's AngleHosei.
+    ''' </summary>
+    <Theory>
+    <InlineData("Button1", -40.0, 1.393, 310.59, "OrangeRed")>
+    <InlineData("Button2", -95.0, 1.4136, 18.99, "OrangeRed")>
+    <InlineData("Button3", -180.0, 1.5606, 86.27, "OrangeRed")>
+    <InlineData("Button4", -235.0, 1.6517, 132.48, "OrangeRed")>
+    <InlineData("Button5", -65.0, 5.1095, 303.96, "Gold")>
+    <InlineData("Button6", -130.0, 4.9523, 9.28, "Gold")>
+    <InlineData("Button7", -95.0, 9.9098, 313.67, "Lime")>
+    Public Sub SimulationButtonPlaysItsFileToTheLastRow(button As String, angleHosei As Double, distance As Double, longitude As Double, planet As String)
+        Using form = Shown()
+            CType(form.Controls(button), Button).PerformClick()
+            Dim angle = (longitude + angleHosei) / 360 * 6.28
+            Dim x = 100 - 50 * distance * Math.Cos(angle), y = 700 + 50 * distance * Math.Sin(angle)
+            Dim picture As Bitmap = CType(form.Controls("PictureBox1"), PictureBox).Image
+            Dim marker = (From px In Enumerable.Range(CInt(x) - 10, 21) From py In Enumerable.Range(CInt(y) - 10, 21)
+                          Where picture.GetPixel(px, py).ToArgb() = Color.FromName(planet).ToArgb()).ToList()
+            Assert.InRange(marker.Count, 50, 100) ' one disk, less the sight line through its centre
+            Assert.InRange(marker.Average(Function(p) p.px) - x, -1.5, 1.5)
+            Assert.InRange(marker.Average(Function(p) p.py) - y, -1.5, 1.5)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub QuitAnsweredNoLeavesTheProgramOpen()
         Using form = Shown(), answer As New Timer With {.Interval = 200}

@@ -212,8 +212,8 @@ Public Class Form1
     Private Sub DTinp1()
 
         ' Rows are stored from index 1, and DMax is the row count. An empty file gives 0, so the
-        ' drawing loops do nothing. Each line needs at least six comma-separated fields, so a
-        ' blank line throws. Fields 1 to 5 must convert to Single, and an 81st line overflows the
+        ' drawing loops do nothing. A line with fewer than six comma-separated fields, such as a
+        ' blank line, is skipped. Fields 1 to 5 must convert to Single, and an 81st line overflows the
         ' 80-row arrays. Rows past DMax left over from a longer earlier file are never read.
         Dim sr As New System.IO.StreamReader(OpenFileName)
         Dim buf As String = sr.ReadLine
@@ -221,13 +221,15 @@ Public Class Form1
         Dim I As Integer = 1
         While IsNothing(buf) = False
             DD2 = buf.Split(",")
-            DD1(I) = DD2(0)
-            DD3(I, 1) = DD2(1)
-            DD3(I, 2) = DD2(2)
-            DD3(I, 3) = DD2(3)
-            DD3(I, 4) = DD2(4)
-            DD3(I, 5) = DD2(5)
-            I = I + 1
+            If DD2.Length >= 6 Then
+                DD1(I) = DD2(0)
+                DD3(I, 1) = DD2(1)
+                DD3(I, 2) = DD2(2)
+                DD3(I, 3) = DD2(3)
+                DD3(I, 4) = DD2(4)
+                DD3(I, 5) = DD2(5)
+                I = I + 1
+            End If
             buf = sr.ReadLine
         End While
 
@@ -239,8 +241,10 @@ Public Class Form1
         '火星２０１６年
 
         Dim bmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
-        ' A fresh bitmap per run discards the previous picture. The same bitmap is reassigned and
-        ' refreshed on every step.
+        ' A fresh bitmap per run replaces the previous picture, which is released here. The same
+        ' bitmap is reassigned and refreshed on every step.
+        PictureBox1.Image.Dispose()
+        PictureBox1.Image = bmp
         Dim g As Graphics = Graphics.FromImage(bmp)
         Dim br2 As New SolidBrush(Color.Black)
         Dim I As Integer
@@ -384,6 +388,8 @@ Public Class Form1
 
         'おわり
         g.Dispose()
+        br2.Dispose()
+        Bfont.Dispose()
 
 
 
@@ -393,6 +399,8 @@ Public Class Form1
         '木星2019年
 
         Dim bmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        PictureBox1.Image.Dispose()
+        PictureBox1.Image = bmp
         Dim g As Graphics = Graphics.FromImage(bmp)
         Dim br2 As New SolidBrush(Color.Black)
         Dim I As Integer
@@ -491,12 +499,16 @@ Public Class Form1
 
         'おわり
         g.Dispose()
+        br2.Dispose()
+        Bfont.Dispose()
     End Sub
 
     Private Sub disp23()
         '土星2019年
 
         Dim bmp As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        PictureBox1.Image.Dispose()
+        PictureBox1.Image = bmp
         Dim g As Graphics = Graphics.FromImage(bmp)
         Dim br2 As New SolidBrush(Color.Black)
         Dim I As Integer
@@ -590,6 +602,8 @@ Public Class Form1
 
         'おわり
         g.Dispose()
+        br2.Dispose()
+        Bfont.Dispose()
     End Sub
 
     ' 以下はボタンをクリックして起動する内容

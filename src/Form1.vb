@@ -48,11 +48,11 @@ Public Class Form1
     Dim TisinKoukei As Single
 
     '星座画像
-    Dim img1 As Image = System.Drawing.Image.FromFile("ohituji1.gif")
     ''' <summary>
     ''' These load when the form is constructed, from paths relative to the working directory. A
     ''' missing file throws before the form opens.
     ''' </summary>
+    Dim img1 As Image = System.Drawing.Image.FromFile("ohituji1.gif")
     Dim img2 As Image = System.Drawing.Image.FromFile("oushi1.gif")
     Dim img3 As Image = System.Drawing.Image.FromFile("futago1.gif")
     Dim img4 As Image = System.Drawing.Image.FromFile("kani1.gif")

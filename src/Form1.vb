@@ -254,14 +254,14 @@ Public Class Form1
         ' Picture corners sit on circles of 850, 950 and 800 px around the sun, outside the 650 px
         ' disk painted below. For 0.0873 rad, 850 * cos ≈ 846.8, so x ≈ 946.8 and y ≈ 700 - 74.1 =
         ' 625.9.
-        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + 100
-        Seiza1Y = 700 - 850 * System.Math.Sin(SeizaAngle1)
+        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + FocusX
+        Seiza1Y = FocusY - 850 * System.Math.Sin(SeizaAngle1)
 
-        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + 100
-        Seiza2Y = 700 - 950 * System.Math.Sin(SeizaAngle2)
+        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + FocusX
+        Seiza2Y = FocusY - 950 * System.Math.Sin(SeizaAngle2)
 
-        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + 100
-        Seiza3Y = 700 - 800 * System.Math.Sin(SeizaAngle3)
+        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + FocusX
+        Seiza3Y = FocusY - 800 * System.Math.Sin(SeizaAngle3)
 
         ' BTN, set by the clicked button, picks the pictures that match its three SeizaAngle
         ' values.
@@ -355,8 +355,8 @@ Public Class Form1
             ' at (100, 700), then shifted right and up by 30 px per unit of column 5. With x - x2
             ' = 30, y2 - y = 40 and dis1 = 50, the result is (580, 60); a column 5 value of 0.5
             ' moves it to (595, 45).
-            xf = 100 + (x - x2) * 800 / dis1 + DD3(I, 5) * 30
-            yf = 700 - (y2 - y) * 800 / dis1 - DD3(I, 5) * 30
+            xf = FocusX + (x - x2) * 800 / dis1 + DD3(I, 5) * 30
+            yf = FocusY - (y2 - y) * 800 / dis1 - DD3(I, 5) * 30
             g.FillEllipse(Brushes.Red, xf, yf, 6, 6)
 
             '年月表示
@@ -407,14 +407,14 @@ Public Class Form1
 
         Dim Bfont As New Font("MS UI Gothic", 10, FontStyle.Bold)
 
-        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + 100
-        Seiza1Y = 700 - 850 * System.Math.Sin(SeizaAngle1)
+        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + FocusX
+        Seiza1Y = FocusY - 850 * System.Math.Sin(SeizaAngle1)
 
-        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + 100
-        Seiza2Y = 700 - 950 * System.Math.Sin(SeizaAngle2)
+        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + FocusX
+        Seiza2Y = FocusY - 950 * System.Math.Sin(SeizaAngle2)
 
-        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + 100
-        Seiza3Y = 700 - 800 * System.Math.Sin(SeizaAngle3)
+        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + FocusX
+        Seiza3Y = FocusY - 800 * System.Math.Sin(SeizaAngle3)
 
         Select Case BTN
             Case 5
@@ -475,8 +475,8 @@ Public Class Form1
             g.DrawLine(Pens.Black, x2, y2, x2 + (x - x2) * 400 / dis1, y2 - (y2 - y) * 400 / dis1)
             ' Same projection as disp21, but on a 760 px circle with 50 px per unit of column 5.
             ' Every row gets a date label here.
-            xf = 100 + (x - x2) * 760 / dis1 + DD3(I, 5) * 50
-            yf = 700 - (y2 - y) * 760 / dis1 - DD3(I, 5) * 50
+            xf = FocusX + (x - x2) * 760 / dis1 + DD3(I, 5) * 50
+            yf = FocusY - (y2 - y) * 760 / dis1 - DD3(I, 5) * 50
             g.FillEllipse(Brushes.Gold, xf, yf, 6, 6)
 
             '年月表示
@@ -515,14 +515,14 @@ Public Class Form1
 
         Dim Bfont As New Font("MS UI Gothic", 10, FontStyle.Bold)
 
-        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + 100
-        Seiza1Y = 700 - 850 * System.Math.Sin(SeizaAngle1)
+        Seiza1X = 850 * System.Math.Cos(SeizaAngle1) + FocusX
+        Seiza1Y = FocusY - 850 * System.Math.Sin(SeizaAngle1)
 
-        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + 100
-        Seiza2Y = 700 - 950 * System.Math.Sin(SeizaAngle2)
+        Seiza2X = 950 * System.Math.Cos(SeizaAngle2) + FocusX
+        Seiza2Y = FocusY - 950 * System.Math.Sin(SeizaAngle2)
 
-        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + 100
-        Seiza3Y = 700 - 800 * System.Math.Sin(SeizaAngle3)
+        Seiza3X = 800 * System.Math.Cos(SeizaAngle3) + FocusX
+        Seiza3Y = FocusY - 800 * System.Math.Sin(SeizaAngle3)
 
         g.DrawImage(img9, Seiza1X, Seiza1Y, 30, 100)
         g.DrawImage(img102, Seiza2X, Seiza2Y, 76, 102)
@@ -577,8 +577,8 @@ Public Class Form1
             '飛翔体の表示
             dis1 = System.Math.Sqrt(System.Math.Pow(x - x2, 2) + System.Math.Pow(y2 - y, 2))
             g.DrawLine(Pens.Black, x2, y2, x2 + (x - x2) * 550 / dis1, y2 - (y2 - y) * 550 / dis1)
-            xf = 100 + (x - x2) * 760 / dis1 + DD3(I, 5) * 50
-            yf = 700 - (y2 - y) * 760 / dis1 - DD3(I, 5) * 50
+            xf = FocusX + (x - x2) * 760 / dis1 + DD3(I, 5) * 50
+            yf = FocusY - (y2 - y) * 760 / dis1 - DD3(I, 5) * 50
             g.FillEllipse(Brushes.Lime, xf, yf, 6, 6)
 
             '年月表示
